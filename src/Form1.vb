@@ -214,9 +214,9 @@ Public Class Form1
             ' s interval TVal(0) is about 0.0833, so index 0 gets -83 and index 998 gets -0.
             ' TVal(0) must still hold the interval here, so it is overwritten only after this
             ' loop.
-            TVal(i) = Str(Int(-(999 - i) * TVal(0)))
+            TVal(i) = Str(Fix(-(999 - i) * TVal(0)))
         Next
-        TVal(0) = Str(Int(-999 * TVal(0)))
+        TVal(0) = Str(Fix(-999 * TVal(0)))
         ' The timer cannot tick until this handler returns on the UI thread, so binding the chart
         ' after Start still comes before the first write.
         Timer1.Start()

@@ -211,4 +211,15 @@ Public Class Form1Tests
                 Assert.Empty(Writes())
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ChartLabelsAreWholeMinutesBeforeNow()
+        Run(Sub(Form)
+                FillServer(Form)
+                Fill(Form, "tbAve", "50", "tbCycleSize", "10", "tbStepSize", "4", "tbInterval", "5", "tbCycleTime", "20", "tbCyclesPerStep", "2")
+                Click(Form, "cmdConnect")
+                Dim Points = Chart(Form).Series(0).Points
+                Assert.Equal({-83.0, 0, 0}, {0, 998, 999}.Select(Function(i) Val(Points(i).AxisLabel)))
+            End Sub)
+    End Sub
 End Class
