@@ -20,13 +20,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
-            Dim Points As DataPointCollection = Series(0).Points
-            If Points.Count < 2 Then Return
-            Dim Ys = Points.Select(Function(p) p.YValues(0)).ToList()
+            Dim Ys = Series(0).Points.Select(Function(p) p.YValues(0)).ToList()
             Dim AxisY As Axis = ChartAreas(0).AxisY
             Dim Lo As Double = If(Double.IsNaN(AxisY.Minimum), Ys.Min(), AxisY.Minimum)
             Dim Hi As Double = If(Double.IsNaN(AxisY.Maximum), Ys.Max(), AxisY.Maximum)
-            If Hi = Lo Then Hi = Lo + 1
             Dim Line(Ys.Count - 1) As PointF
             For i As Integer = 0 To Ys.Count - 1
                 Line(i) = New PointF(CSng(i * (Width - 1) / (Ys.Count - 1)), CSng((Hi - Ys(i)) * (Height - 1) / (Hi - Lo)))
