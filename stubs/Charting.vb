@@ -97,19 +97,18 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim Ys As IEnumerator = yValues.GetEnumerator()
             For Each x As Object In xValue
                 Ys.MoveNext()
-                Add(New DataPoint(Count + 1, CDbl(Ys.Current)) With {.AxisLabel = CStr(x)})
+                Add(New DataPoint(0, CDbl(Ys.Current)) With {.AxisLabel = CStr(x)})
             Next
             Owner.Chart?.Invalidate()
         End Sub
     End Class
 
     Public Class DataPoint
-        Public Property XValue As Double
         Public Property YValues As Double()
         Public Property AxisLabel As String = ""
 
+        ' Nothing reads the x value: the points are drawn evenly spaced in their order.
         Public Sub New(ByVal xValue As Double, ByVal yValue As Double)
-            Me.XValue = xValue
             YValues = {yValue}
         End Sub
     End Class
