@@ -145,7 +145,13 @@ Public Class Form1
         ReDim MyOPCItems(1)
         ' OPC Automation arrays are 1-based, so only element 1 is used. The 9 is the client handle
         ' passed with the item.
-        MyOPCItems(1) = MyOPCGroup.OPCItems.AddItem(Controls("TagName1").Text, 9)
+        Try
+            MyOPCItems(1) = MyOPCGroup.OPCItems.AddItem(Controls("TagName1").Text, 9)
+        Catch ex As System.Exception
+            MsgBox("Tagname errors")
+            MyOPCServer.Disconnect()
+            Exit Sub
+        End Try
 
         'disable connect button, enable disconnect button    
         cmdDisconnect.Enabled = True
@@ -170,7 +176,7 @@ Public Class Form1
             ' Int(62*1.01)=62.
             ValChart.ChartAreas(0).AxisY.Minimum = Int((Val(tbAve.Text) - Val(tbStepSize.Text) / 2 - Val(tbCycleSize.Text)) / 1.01)
             ValChart.ChartAreas(0).AxisY.Maximum = Int((Val(tbAve.Text) + Val(tbStepSize.Text) / 2 + Val(tbCycleSize.Text)) * 1.01)
-            Timer1.Interval = Val(tbInterval.Text) * 1000
+            If Val(tbInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbInterval.Text) * 1000
         End If
 
         If WhatToDo = 2 Then
@@ -181,7 +187,7 @@ Public Class Form1
             ' padded by that amount.
             ValChart.ChartAreas(0).AxisY.Minimum = Int(Val(tbLo.Text) - Val(tbDeltaHi.Text) - 1)
             ValChart.ChartAreas(0).AxisY.Maximum = Int(Val(tbHi.Text) + Val(tbDeltaHi.Text) + 1)
-            Timer1.Interval = Val(tbIntervalD.Text) * 1000
+            If Val(tbIntervalD.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbIntervalD.Text) * 1000
         End If
 
         If WhatToDo = 3 Then
@@ -204,7 +210,7 @@ Public Class Form1
             ValChart.ChartAreas(0).AxisY.Minimum = Int(MinFile - 1)
             ValChart.ChartAreas(0).AxisY.Maximum = Int(MaxFile + 1)
             TVal(0) = Val(tbFileInterval.Text) / 60
-            Timer1.Interval = Val(tbFileInterval.Text) * 1000
+            If Val(tbFileInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbFileInterval.Text) * 1000
         End If
 
         'Initialise array
@@ -278,8 +284,8 @@ Public Class Form1
             CyclesPerStep = Val(tbCyclesPerStep.Text)
             ' Settings are re-read from the text boxes on every tick, so edits take effect while
             ' the generator is running. Val turns non-numeric text into 0 without the checks done
-            ' at start.
-            Timer1.Interval = Val(tbInterval.Text) * 1000
+            ' at start, and an interval under 1 ms leaves the timer at its last interval.
+            If Val(tbInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbInterval.Text) * 1000
 
             'reset direction if change in sign of step
             Factor = Int(CycleTime * CyclesPerStep / CycleInterval)
@@ -297,7 +303,7 @@ Public Class Form1
         If WhatToDo = 2 Then 'now drift specific
             Dim Step1 As Single
             'Set up parameters
-            Timer1.Interval = Val(tbIntervalD.Text) * 1000
+            If Val(tbIntervalD.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbIntervalD.Text) * 1000
             ' Math.Abs keeps Direction at +1 or -1 whatever its previous sign. The value turns
             ' only once it has reached or passed a limit.
             If NewValue >= Val(tbHi.Text) Then Direction = -Math.Abs(Direction)
@@ -311,7 +317,7 @@ Public Class Form1
 
         If WhatToDo = 3 Then
             'Read from file here
-            Timer1.Interval = Val(tbFileInterval.Text) * 1000
+            If Val(tbFileInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbFileInterval.Text) * 1000
 
             'Find next value
             Counter = Counter + 1

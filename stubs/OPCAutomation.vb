@@ -41,7 +41,10 @@ Namespace OPCAutomation
     Public Class OPCItems
         Private ReadOnly Items As New Dictionary(Of Integer, OPCItem)
 
+        ' An empty item ID names no tag, so the server refuses it, as a server refuses any ID it
+        ' does not know.
         Public Function AddItem(ByVal ItemID As String, ByVal ClientHandle As Integer) As OPCItem
+            If ItemID = "" Then Throw New ArgumentException("Unknown item ID", "ItemID")
             Dim Item As New OPCItem(ItemID, Items.Count + 1)
             Items.Add(Item.ServerHandle, Item)
             Return Item

@@ -176,6 +176,9 @@ Public Class Form1Tests
                 Next
                 Assert.True(Values.Max() >= 20, "the drift never reached the high limit")
                 Assert.InRange(Values.Last(), 7, 23)
+                ' Clearing the interval while running leaves the timer at its last interval.
+                Fill(Form, "tbIntervalD", "")
+                Assert.Equal(50, WaitForWrites(50).Count)
             End Sub)
     End Sub
 
@@ -197,7 +200,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub StartRefusesPlaceholderNamesNonNumbersAndAMissingFile()
+    Public Sub StartRefusesPlaceholderNamesNonNumbersAMissingFileAndAnUnknownTag()
         Run(Sub(Form)
                 Fill(Form, "tbAve", "50", "tbCycleSize", "10", "tbStepSize", "4", "tbInterval", "1", "tbCycleTime", "20", "tbCyclesPerStep", "2")
                 Click(Form, "cmdConnect")
@@ -206,7 +209,10 @@ Public Class Form1Tests
                 Click(Form, "cmdConnect")
                 SelectTab(Form, 2)
                 Click(Form, "cmdConnect")
-                Assert.Equal({"Type hardware server name in server name box", "Average should be a numeric value", "Select a text file with values first"}, Messages)
+                SelectTab(Form, 0)
+                Fill(Form, "tbAve", "50", "TagName1", "")
+                Click(Form, "cmdConnect")
+                Assert.Equal({"Type hardware server name in server name box", "Average should be a numeric value", "Select a text file with values first", "Tagname errors"}, Messages)
                 Assert.True(Field(Form, "cmdConnect").Enabled)
                 Assert.Empty(Writes())
             End Sub)
