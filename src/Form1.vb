@@ -261,6 +261,7 @@ Public Class Form1
         Catch ex As System.Exception
             ' Any failure while writing ends the application instead of continuing with later
             ' ticks.
+            Timer1.Stop()
             MsgBox("Tagname errors")
             Application.Exit()
         End Try
@@ -407,7 +408,12 @@ Public Class Form1
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim MySaveFile As System.IO.FileStream
-        MySaveFile = System.IO.File.Create("SigGen Defaults.txt")
+        Try
+            MySaveFile = System.IO.File.Create("SigGen Defaults.txt")
+        Catch ex As System.Exception
+            MsgBox("Saving defaults failed")
+            Exit Sub
+        End Try
         Dim info() As Byte
 
         ' The True flag only affects GetPreamble, so GetBytes writes no byte-order mark to the
