@@ -247,17 +247,17 @@ Public Class Form1
 
     'Write additional value to tag  
     Private Sub WriteVal(ByVal WVal As Single)
-        'Number of tags written in Tagname dimension
-        Dim Tagname(1) As Integer
+        'Number of tags written in ServerHandles dimension
+        Dim ServerHandles(1) As Integer
         Dim TagVals(1) As Object
         Dim Er As System.Array
         Try
             ' SyncWrite takes 1-based handle and value arrays. Element 0 is left empty and the
             ' count is 1.
-            Tagname(1) = MyOPCItems(1).ServerHandle
+            ServerHandles(1) = MyOPCItems(1).ServerHandle
             TagVals(1) = WVal
             TagVal1.Text = Str(WVal)
-            MyOPCGroup.SyncWrite(1, Tagname, TagVals, Er)
+            MyOPCGroup.SyncWrite(1, ServerHandles, TagVals, Er)
         Catch ex As System.Exception
             ' Any failure while writing ends the application instead of continuing with later
             ' ticks.
@@ -345,10 +345,10 @@ Public Class Form1
         Dim i As Integer
         'New code to read values
         Try
-            Dim sInputFilePath As New OpenFileDialog
+            Dim InputFileDialog As New OpenFileDialog
             Dim MyReader As System.IO.StreamReader
-            If sInputFilePath.ShowDialog() = DialogResult.OK Then
-                MyReader = New System.IO.StreamReader(sInputFilePath.FileName)
+            If InputFileDialog.ShowDialog() = DialogResult.OK Then
+                MyReader = New System.IO.StreamReader(InputFileDialog.FileName)
                 i = 0
                 ' The first pass only counts lines so the array can be sized. Blank lines are
                 ' counted too.
@@ -361,7 +361,7 @@ Public Class Form1
                 ReDim FileValues(i)
                 NumFileValues = i
                 MyReader.Close()
-                MyReader = New System.IO.StreamReader(sInputFilePath.FileName)
+                MyReader = New System.IO.StreamReader(InputFileDialog.FileName)
                 i = 0
                 Do While MyReader.EndOfStream = False
                     i = i + 1
