@@ -47,6 +47,14 @@ Public Class Form1
         Return (ReturnFlag)
     End Function
 
+    ''' <summary>
+    ''' Sets the timer to the interval in seconds. An interval under 1 ms leaves the timer at its last
+    ''' interval.
+    ''' </summary>
+    Private Sub SetInterval(ByVal Seconds As Double)
+        If Seconds * 1000 >= 1 Then Timer1.Interval = Seconds * 1000
+    End Sub
+
     'Connect to OPCServer   
     Private Sub cmdConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConnect.Click
 
@@ -176,7 +184,7 @@ Public Class Form1
             ' Int(62*1.01)=62.
             ValChart.ChartAreas(0).AxisY.Minimum = Int((Val(tbAve.Text) - Val(tbStepSize.Text) / 2 - Val(tbCycleSize.Text)) / 1.01)
             ValChart.ChartAreas(0).AxisY.Maximum = Int((Val(tbAve.Text) + Val(tbStepSize.Text) / 2 + Val(tbCycleSize.Text)) * 1.01)
-            If Val(tbInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbInterval.Text) * 1000
+            SetInterval(Val(tbInterval.Text))
         End If
 
         If WhatToDo = 2 Then
@@ -187,7 +195,7 @@ Public Class Form1
             ' padded by that amount.
             ValChart.ChartAreas(0).AxisY.Minimum = Int(Val(tbLo.Text) - Val(tbDeltaHi.Text) - 1)
             ValChart.ChartAreas(0).AxisY.Maximum = Int(Val(tbHi.Text) + Val(tbDeltaHi.Text) + 1)
-            If Val(tbIntervalD.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbIntervalD.Text) * 1000
+            SetInterval(Val(tbIntervalD.Text))
         End If
 
         If WhatToDo = 3 Then
@@ -210,7 +218,7 @@ Public Class Form1
             ValChart.ChartAreas(0).AxisY.Minimum = Int(MinFile - 1)
             ValChart.ChartAreas(0).AxisY.Maximum = Int(MaxFile + 1)
             TVal(0) = Val(tbFileInterval.Text) / 60
-            If Val(tbFileInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbFileInterval.Text) * 1000
+            SetInterval(Val(tbFileInterval.Text))
         End If
 
         'Initialise array
@@ -285,8 +293,8 @@ Public Class Form1
             CyclesPerStep = Val(tbCyclesPerStep.Text)
             ' Settings are re-read from the text boxes on every tick, so edits take effect while
             ' the generator is running. Val turns non-numeric text into 0 without the checks done
-            ' at start, and an interval under 1 ms leaves the timer at its last interval.
-            If Val(tbInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbInterval.Text) * 1000
+            ' at start.
+            SetInterval(Val(tbInterval.Text))
 
             'reset direction if change in sign of step
             Factor = Int(CycleTime * CyclesPerStep / CycleInterval)
@@ -304,7 +312,7 @@ Public Class Form1
         If WhatToDo = 2 Then 'now drift specific
             Dim Step1 As Single
             'Set up parameters
-            If Val(tbIntervalD.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbIntervalD.Text) * 1000
+            SetInterval(Val(tbIntervalD.Text))
             ' Math.Abs keeps Direction at +1 or -1 whatever its previous sign. The value turns
             ' only once it has reached or passed a limit.
             If NewValue >= Val(tbHi.Text) Then Direction = -Math.Abs(Direction)
@@ -318,7 +326,7 @@ Public Class Form1
 
         If WhatToDo = 3 Then
             'Read from file here
-            If Val(tbFileInterval.Text) * 1000 >= 1 Then Timer1.Interval = Val(tbFileInterval.Text) * 1000
+            SetInterval(Val(tbFileInterval.Text))
 
             'Find next value
             Counter = Counter + 1
